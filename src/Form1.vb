@@ -62,6 +62,9 @@ Public Class Form1
         Voice.Volume = BarVolume.Value
     End Sub
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono's tool strip hands no mouse-down from a hosted bar on to its item.
+        AddHandler BarVolume.Control.MouseDown, AddressOf VolumeBar_MouseDown
+        AddHandler BarRate.Control.MouseDown, AddressOf BarRate_MouseDown
         ListVoiceTokens = Voice.GetVoices("", "") ' Get a list of voices
         Dim i As Integer
         For i = 0 To ListVoiceTokens.Count - 1
