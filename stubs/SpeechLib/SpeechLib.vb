@@ -1,13 +1,7 @@
 ' Stand-in for SAPI's COM library SpeechLib, its speech engine and the sound device: only the
 ' members that Form1 calls. The speech is made by Debian's espeak-ng; the sound device's stand-in
 ' is the file speaker.wav in the temp folder, written anew for each utterance.
-Imports System.Diagnostics
-Imports System.IO
-Imports System.Text
-Imports System.Threading.Tasks
-
 Public Enum SpeechVoiceSpeakFlags
-    SVSFDefault = 0
     SVSFlagsAsync = 1
 End Enum
 
@@ -25,7 +19,7 @@ Public Class SpObjectToken
     Public Sub New(ByVal Name As String)
         Me.Name = Name
     End Sub
-    Public Function GetDescription(Optional ByVal Locale As Integer = 0) As String
+    Public Function GetDescription() As String
         Return Name
     End Function
 End Class
@@ -42,7 +36,7 @@ End Class
 Public Class SpFileStream
     Public ReadOnly Property Format As New SpAudioFormat
     Friend FileName As String
-    Public Sub Open(ByVal FileName As String, Optional ByVal FileMode As SpeechStreamFileMode = SpeechStreamFileMode.SSFMCreateForWrite, Optional ByVal DoEvents As Boolean = False)
+    Public Sub Open(ByVal FileName As String, ByVal FileMode As SpeechStreamFileMode, ByVal DoEvents As Boolean)
         Me.FileName = FileName
     End Sub
     Public Sub Close()
@@ -58,7 +52,7 @@ Public Class SpVoice
     ' Each utterance runs after the one before it, as SAPI queues speech.
     Private Queue As Task = Task.FromResult(0)
 
-    Public Function GetVoices(Optional ByVal RequiredAttributes As String = "", Optional ByVal OptionalAttributes As String = "") As ISpeechObjectTokens
+    Public Function GetVoices(ByVal RequiredAttributes As String, ByVal OptionalAttributes As String) As ISpeechObjectTokens
         Dim Tokens As New ISpeechObjectTokens
         Dim Lines = Run("--voices", Nothing).Split(ControlChars.Lf)
         For i = 1 To Lines.Length - 1
@@ -69,15 +63,14 @@ Public Class SpVoice
         Return Tokens
     End Function
 
-    Public Function Speak(ByVal Text As String, Optional ByVal Flags As SpeechVoiceSpeakFlags = SpeechVoiceSpeakFlags.SVSFDefault) As Integer
+    Public Sub Speak(ByVal Text As String, Optional ByVal Flags As SpeechVoiceSpeakFlags = 0)
         Dim Target = If(AudioOutputStream Is Nothing, Path.Combine(Path.GetTempPath(), "speaker.wav"), AudioOutputStream.FileName)
         ' Rate 0 is espeak-ng's 175 words a minute; each 10 steps doubles or halves it.
         Dim Arguments = String.Format("--stdin -a {0} -s {1} -w ""{2}""", Volume, CInt(175 * 2 ^ (Rate / 10)), Target)
         If Voice IsNot Nothing Then Arguments &= " -v """ & Voice.GetDescription() & """"
         Queue = Queue.ContinueWith(Sub(Previous) Run(Arguments, Text))
         If (Flags And SpeechVoiceSpeakFlags.SVSFlagsAsync) = 0 Then Queue.Wait()
-        Return 1
-    End Function
+    End Sub
 
     Private Shared Function Run(ByVal Arguments As String, ByVal Input As String) As String
         Dim Info As New ProcessStartInfo("espeak-ng", Arguments) With {.UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True}
