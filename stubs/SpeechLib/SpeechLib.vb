@@ -80,9 +80,8 @@ Public Class SpVoice
                 Engine.StandardInput.BaseStream.Write(Bytes, 0, Bytes.Length)
             End If
             Engine.StandardInput.Close()
-            Dim Output = Engine.StandardOutput.ReadToEnd()
-            Engine.WaitForExit()
-            Return Output
+            ' The output ends when espeak-ng exits, after it has closed its wave file.
+            Return Engine.StandardOutput.ReadToEnd()
         End Using
     End Function
 End Class
