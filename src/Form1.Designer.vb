@@ -47,7 +47,7 @@ Partial Class Form1
         '
         'ComDlgSave
         '
-        Me.ComDlgSave.DefaultExt = "*.wav"
+        Me.ComDlgSave.DefaultExt = "wav"
         Me.ComDlgSave.FileName = "MyTextToSpeech"
         Me.ComDlgSave.Filter = "Wave File | *.wav"
         '
