@@ -19,16 +19,16 @@ Public Class Form1
         End If
         TextBox.Focus()
     End Sub
-    Private Sub SaveToWave(ByVal FileName As Object)
+    Private Sub SaveToWave(ByVal SpeechText As Object)
         If ComDlgSave.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim sp_FileStream As New SpFileStream
             ' The format is set before Open so the file is created with it.
             sp_FileStream.Format.Type = SpeechAudioFormatType.SAFT22kHz16BitMono
             sp_FileStream.Open(ComDlgSave.FileName, SpeechStreamFileMode.SSFMCreateForWrite, False)
             Me.Voice.AudioOutputStream = sp_FileStream
-            ' FileName holds the text to speak, not a path. Without the async flag this call
+            ' Without the async flag this call
             ' returns only after all speech is in the stream, so it must come before Close.
-            Voice.Speak(CType(FileName, String))
+            Voice.Speak(CType(SpeechText, String))
             sp_FileStream.Close()
             sp_FileStream = Nothing
             ' Clearing the output stream sends later speech back to the default audio output.
