@@ -19,7 +19,7 @@ Public Class Form1
         End If
         TextBox.Focus()
     End Sub
-    Private Sub SaveToWave(ByVal SpeechText As Object)
+    Private Sub SaveToWave(ByVal SpeechText As String)
         If ComDlgSave.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim sp_FileStream As New SpFileStream
             ' The format is set before Open so the file is created with it.
@@ -28,7 +28,7 @@ Public Class Form1
             Me.Voice.AudioOutputStream = sp_FileStream
             ' Without the async flag this call
             ' returns only after all speech is in the stream, so it must come before Close.
-            Voice.Speak(CType(SpeechText, String))
+            Voice.Speak(SpeechText)
             sp_FileStream.Close()
             sp_FileStream = Nothing
             ' Clearing the output stream sends later speech back to the default audio output.
@@ -74,7 +74,7 @@ Public Class Form1
         ListBoxVoices.SelectedIndex = 0
         Voice.Voice = ListVoiceTokens.Item(ListBoxVoices.SelectedIndex) ' Select the first voice for speaking.
         For Each fnt As FontFamily In FontFamily.Families
-            ListBoxFonts.Items.Add(CStr(fnt.Name))
+            ListBoxFonts.Items.Add(fnt.Name)
         Next
     End Sub
     Private Sub ListVoices_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBoxVoices.SelectedIndexChanged
