@@ -26,8 +26,8 @@ Public Class Form1
             sp_FileStream.Format.Type = SpeechAudioFormatType.SAFT22kHz16BitMono
             sp_FileStream.Open(ComDlgSave.FileName, SpeechStreamFileMode.SSFMCreateForWrite, False)
             Me.Voice.AudioOutputStream = sp_FileStream
-            ' Without the async flag this call
-            ' returns only after all speech is in the stream, so it must come before Close.
+            ' Without the async flag this call returns only after all speech is in the stream, so it
+            ' must come before Close.
             Voice.Speak(SpeechText)
             sp_FileStream.Close()
             sp_FileStream = Nothing
